@@ -14,7 +14,7 @@ Partial Public Class ObnoNo
     ''' <summary>
     ''' Empty until the first successful save; later saves reuse this name.
     ''' </summary>
-    Private savedFileName As String
+    Private savedFileName As String = ""
 
 #Region "DataGridViewのコンボボックス登録値の共通処理"
 
@@ -116,7 +116,7 @@ Partial Public Class ObnoNo
 
 #Region "選択されたアクションへの座標コピー"
 
-    Private Sub cmdInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInsert.Click
 
         ' With no current cell, the exception is caught and the click does nothing.
         Try
@@ -145,9 +145,72 @@ Partial Public Class ObnoNo
 
 #End Region
 
+#Region "地図"
+
+    ''' <summary>
+    ''' Loads the map page that the build copies beside the program.
+    ''' </summary>
+    Private Sub setMap()
+        brsGps.Navigate(IO.Path.Combine(Application.StartupPath, "map.html"))
+    End Sub
+
+    Private Sub cmdResetMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdResetMap.Click
+        setMap()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the page's marker position and zoom. A position other than the one last seen is kept
+    ''' in numLat_back/numLng_back and, with chkLatLngOverwrite checked, copied into the current
+    ''' event row. With no page or input, nothing changes.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Try
+            numLat.Value = CDec(brsGps.Document.GetElementById("lat").GetAttribute("value"))
+            numLng.Value = CDec(brsGps.Document.GetElementById("lng").GetAttribute("value"))
+            numZoom.Value = CDec(brsGps.Document.GetElementById("zoom").GetAttribute("value"))
+
+            If numLat.Value <> numLat_back.Value Or numLng.Value <> numLng_back.Value Then
+                numLat_back.Value = numLat.Value
+                numLng_back.Value = numLng.Value
+                If chkLatLngOverwrite.Checked Then cmdInsert_Click(cmdInsert, EventArgs.Empty)
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub cmdZoomUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZoomUp.Click
+        setMapZoom(numZoom.Value + 1)
+    End Sub
+
+    Private Sub cmdZoomOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZoomOut.Click
+        setMapZoom(numZoom.Value - 1)
+    End Sub
+
+    ''' <summary>
+    ''' Sets the zoom, kept within numZoom's range, and writes it to the map page in the same
+    ''' waitflg … flg "2" order that loadDataFromFile uses.
+    ''' </summary>
+    Private Sub setMapZoom(ByVal zoom As Decimal)
+        numZoom.Value = Math.Min(Math.Max(zoom, numZoom.Minimum), numZoom.Maximum)
+
+        Try
+            brsGps.Document.GetElementById("waitflg").SetAttribute("value", "1")
+            brsGps.Document.GetElementById("lat").SetAttribute("value", CStr(numLat.Value))
+            brsGps.Document.GetElementById("lng").SetAttribute("value", CStr(numLng.Value))
+            brsGps.Document.GetElementById("zoom").SetAttribute("value", CStr(numZoom.Value))
+            brsGps.Document.GetElementById("flg").SetAttribute("value", "2")
+            brsGps.Document.GetElementById("waitflg").SetAttribute("value", "")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+#End Region
+
 #Region "アクションリーリヤル全体の操作"
 
-    Private Sub cmdSaveToText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdSaveToText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveToText.Click
 
         Dim errMessage As String = "", saveFileName As String
 
@@ -185,7 +248,7 @@ Partial Public Class ObnoNo
 
     End Sub
 
-    Private Sub cmdExecTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdExecTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecTest.Click
 
         Dim cmp As String = savedFileName, iframeSRC As String = "", errMessage As String = ""
 
@@ -368,7 +431,7 @@ Partial Public Class ObnoNo
 
             actionType = getDgvComboBoxValue(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmEventType").Value))
 
-            If CDbl(actionType) = 1 Then
+            If actionType = "1" Then
                 intMarkerId += 1
                 ' Team counts only decide which commander names are required later; a team with no
                 ' added units needs none.

@@ -153,7 +153,7 @@ Partial Public Class ObnoNo
     End Function
 
 
-    Private Sub cmdLoadByText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdLoadByText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLoadByText.Click
         Dim fileName As String = ""
 
         If Me.isValueChanged = True Then
@@ -170,7 +170,7 @@ Partial Public Class ObnoNo
     End Sub
 
 
-    Private Sub ObnoNo_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ObnoNo_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter, dgvList.DragEnter, SplitContainer1.Panel1.DragEnter
         'ドラッグされているデータがファイルだけだった時は、コピーとする
         If (e.Data.GetDataPresent(DataFormats.FileDrop)) Then
             ' Any file drop is accepted here. The number of dropped items is checked in DragDrop.
@@ -180,7 +180,7 @@ Partial Public Class ObnoNo
         End If
     End Sub
 
-    Private Sub ObnoNo_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ObnoNo_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop, dgvList.DragDrop, SplitContainer1.Panel1.DragDrop
 
         If Me.isValueChanged = True Then
             If MessageBox.Show("このシナリオデータは変更されていますが、まだ保存されていません。" & vbCrLf & "データを破棄して終了してもよろしいですか？", Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
@@ -409,7 +409,7 @@ Partial Public Class ObnoNo
 
     End Function
 
-    Private Sub cmdClearScenario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdClearScenario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClearScenario.Click
 
         If Me.isValueChanged = True Then        '変更が行われていて、それがまだ保存されていない時
             If MessageBox.Show("このシナリオデータは変更されていますが、まだ保存されていません。" & vbCrLf _

@@ -1,6 +1,21 @@
 Partial Class ObnoNo
     Inherits System.Windows.Forms.Form
 
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     'Windows フォーム デザイナーを使用して変更できます。  
     'コード エディターを使って変更しないでください。
@@ -1413,4 +1428,61 @@ Partial Class ObnoNo
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents pnlWebBrowser As System.Windows.Forms.Panel
+    Friend WithEvents txtAddr As System.Windows.Forms.TextBox
+    Friend WithEvents txtUnit As System.Windows.Forms.TextBox
+    Friend WithEvents chkLatLngOverwrite As System.Windows.Forms.CheckBox
+    Friend WithEvents clmTeamName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents clmTeamNo2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents clmDirection2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents cmdLineInsert As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdUp As System.Windows.Forms.Button
+    Friend WithEvents cmdDown As System.Windows.Forms.Button
+    Friend WithEvents cmdCopyMapToStart As System.Windows.Forms.Button
+    Friend WithEvents cmdInsert As System.Windows.Forms.Button
+    Friend WithEvents cmdZoomUp As System.Windows.Forms.Button
+    Friend WithEvents cmdZoomOut As System.Windows.Forms.Button
+    Friend WithEvents cmdResetMap As System.Windows.Forms.Button
+    Friend WithEvents cmdSaveToText As System.Windows.Forms.Button
+    Friend WithEvents cmdLoadByText As System.Windows.Forms.Button
+    Friend WithEvents cmdExecTest As System.Windows.Forms.Button
+    Friend WithEvents cmdClearScenario As System.Windows.Forms.Button
+    Friend WithEvents cmdLoadScen As System.Windows.Forms.Button
+    Friend WithEvents cmdSaveScen As System.Windows.Forms.Button
 End Class

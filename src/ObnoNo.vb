@@ -57,9 +57,26 @@ Partial Public Class ObnoNo
     Friend WithEvents clmImageUrl As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents clmMessage As System.Windows.Forms.DataGridViewTextBoxColumn
 
+    Public Sub New()
+
+        ' この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        ' InitializeComponent() 呼び出しの後で初期化を追加します。
+        objFilePathStringsUtil = New clsFilePathStringsUtil
+    End Sub
+
+    Private Sub ObnoNo_Load(sender As Object, e As EventArgs) Handles Me.Load
+        setMap()
+        Timer1.Start()
+
+        '前回編集していたシナリオがまだあれば開き直す
+        If IO.File.Exists(My.Settings.LAST_EDETING_SCENARIO_PATH) Then loadScenario(My.Settings.LAST_EDETING_SCENARIO_PATH)
+    End Sub
+
 #Region "event editor"
 
-    Private Sub dgvCurrentMarker_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvCurrentMarker_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCurrentMarker.CellClick
         Try
             Dim row As Integer
             Dim idx As Integer
@@ -82,20 +99,20 @@ Partial Public Class ObnoNo
                 ' only difference between the two handlers.
                 brsGps.Document.GetElementById("flg").SetAttribute("value", "1")
                 brsGps.Document.GetElementById("waitflg").SetAttribute("value", "")
-                ' Only a numeric clmIdx moves the unit index of the current row.
-                If Integer.TryParse(nullStr(dgvCurrentMarker.Rows(e.RowIndex).Cells("clmIdx").Value), idx) = True Then
-                    setUnitIndexInCurrentRow(idx, False)
-                End If
             Catch ex As Exception
 
             End Try
+            ' Only a numeric clmIdx moves the unit index of the current row, with or without the page.
+            If Integer.TryParse(nullStr(dgvCurrentMarker.Rows(e.RowIndex).Cells("clmIdx").Value), idx) = True Then
+                setUnitIndexInCurrentRow(idx, False)
+            End If
 
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub dgvCurrentMarker_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvCurrentMarker_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCurrentMarker.CellDoubleClick
         Try
             Dim row As Integer
             Dim idx As Integer
@@ -113,12 +130,12 @@ Partial Public Class ObnoNo
                 ' Same sequence as the single-click handler, but with flg "2".
                 brsGps.Document.GetElementById("flg").SetAttribute("value", "2")
                 brsGps.Document.GetElementById("waitflg").SetAttribute("value", "")
-                If Integer.TryParse(nullStr(dgvCurrentMarker.Rows(e.RowIndex).Cells("clmIdx").Value), idx) = True Then
-                    setUnitIndexInCurrentRow(idx, False)
-                End If
             Catch ex As Exception
 
             End Try
+            If Integer.TryParse(nullStr(dgvCurrentMarker.Rows(e.RowIndex).Cells("clmIdx").Value), idx) = True Then
+                setUnitIndexInCurrentRow(idx, False)
+            End If
 
         Catch ex As Exception
 
@@ -126,36 +143,90 @@ Partial Public Class ObnoNo
     End Sub
 
     ''' <summary>
+    ''' Writes the clicked unit's index into the marker-index cell of the current event row. A
+    ''' read-only cell, where the row's type takes no unit or the index is fixed, is written only
+    ''' when isReadOnlyOverwrite is True.
+    ''' </summary>
+    Private Sub setUnitIndexInCurrentRow(ByVal idx As Integer, ByVal isReadOnlyOverwrite As Boolean)
+        With dgvList.CurrentRow.Cells("clmMarkerIndex")
+            If .ReadOnly = False Or isReadOnlyOverwrite = True Then .Value = idx.ToString
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Lists the units as they stand at currentEventRow, walking the event list from its first
+    ''' row: a unit-add row (type 1) adds a unit, a move row (type 0) moves it and turns it
+    ''' toward the move, a delete row (type 2) removes it. "--" cells count as empty.
+    ''' </summary>
+    Private Sub makeMarkerList()
+        dgvCurrentMarker.Rows.Clear()
+
+        For row As Integer = 0 To Math.Min(currentEventRow, dgvList.Rows.Count - 1)
+            Dim cells As DataGridViewCellCollection = dgvList.Rows(row).Cells
+            Dim evn As String = getDgvComboBoxValue(nullStr(cells("clmEventType").Value))
+            Dim idx As String = nullStr(cells("clmMarkerIndex").Value).Replace("--", "").Trim
+            Dim lat As String = nullStr(cells("clmLat").Value).Replace("--", "")
+            Dim lng As String = nullStr(cells("clmLng").Value).Replace("--", "")
+
+            If evn = "1" Then
+                'チーム欄は「1:赤」の形式
+                Dim team As String = nullStr(cells("clmTeamNo").Value).Replace("--", "")
+                dgvCurrentMarker.Rows.Add(idx, nullStr(cells("clmMessage").Value), team.Substring(team.IndexOf(":") + 1), lat, lng,
+                                          getDgvComboBoxValue(team), getDgvComboBoxValue(nullStr(cells("clmDirection").Value).Replace("--", "")))
+            ElseIf evn = "0" Or evn = "2" Then
+                For Each marker As DataGridViewRow In dgvCurrentMarker.Rows
+                    If nullStr(marker.Cells("clmIdx").Value) <> idx Then Continue For
+
+                    If evn = "2" Then
+                        dgvCurrentMarker.Rows.Remove(marker)
+                    ElseIf isLatLngCorrect(lat, lng, False) Then
+                        ' The unit faces the way it moved; a unit that had no position keeps its direction.
+                        If isLatLngCorrect(nullStr(marker.Cells("clmLat2").Value), nullStr(marker.Cells("clmLng2").Value), False) Then
+                            marker.Cells("clmDirection2").Value = getDirectionNo(CDbl(marker.Cells("clmLat2").Value), CDbl(marker.Cells("clmLng2").Value), CDbl(lat), CDbl(lng)).ToString
+                        End If
+                        marker.Cells("clmLat2").Value = lat
+                        marker.Cells("clmLng2").Value = lng
+                    End If
+                    Exit For
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
     ''' NumericUpDown rejects a value outside its Minimum and Maximum, so the start fields need
     ''' ranges at least as wide as the map fields.
     ''' </summary>
-    Private Sub cmdCopyMapToStart_Click(sender As Object, e As EventArgs)
+    Private Sub cmdCopyMapToStart_Click(sender As Object, e As EventArgs) Handles cmdCopyMapToStart.Click
         numStartLat.Value = numLat.Value
         numStartLng.Value = numLng.Value
         numStartZoom.Value = numZoom.Value
     End Sub
 
-    Private Sub scenario_TextChanged(sender As Object, e As EventArgs)
+    Private Sub scenario_TextChanged(sender As Object, e As EventArgs) Handles txtScenarioName.TextChanged, txtDateString.TextChanged, txtCatchText.TextChanged, _
+        txtTeam1_Commander.TextChanged, txtTeam2_Commander.TextChanged, txtTeam3_Commander.TextChanged, _
+        txtTeam1_Description.TextChanged, txtTeam2_Description.TextChanged, txtTeam3_Description.TextChanged
         isValueChanged = True
     End Sub
 
-    Private Sub scenario_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub scenario_ValueChanged(sender As Object, e As EventArgs) Handles numStartLat.ValueChanged, numStartLng.ValueChanged, numStartZoom.ValueChanged, _
+        numTeam1_Troops.ValueChanged, numTeam2_Troops.ValueChanged, numTeam3_Troops.ValueChanged
         isValueChanged = True
     End Sub
 
-    Private Sub txtTeam1_Description_Enter(sender As Object, e As EventArgs)
+    Private Sub txtTeam1_Description_Enter(sender As Object, e As EventArgs) Handles txtTeam1_Description.Enter
         setEditingMessage(editingControl.Team1Description)
     End Sub
 
-    Private Sub txtTeam2_Description_Enter(sender As Object, e As EventArgs)
+    Private Sub txtTeam2_Description_Enter(sender As Object, e As EventArgs) Handles txtTeam2_Description.Enter
         setEditingMessage(editingControl.Team2Description)
     End Sub
 
-    Private Sub txtTeam3_Description_Enter(sender As Object, e As EventArgs)
+    Private Sub txtTeam3_Description_Enter(sender As Object, e As EventArgs) Handles txtTeam3_Description.Enter
         setEditingMessage(editingControl.Team3Description)
     End Sub
 
-    Private Sub txtCatchText_Enter(sender As Object, e As EventArgs)
+    Private Sub txtCatchText_Enter(sender As Object, e As EventArgs) Handles txtCatchText.Enter
         setEditingMessage(editingControl.CatchText)
     End Sub
 
@@ -192,7 +263,7 @@ Partial Public Class ObnoNo
         isMessageForceEditing = False
     End Sub
 
-    Private Sub txtMessage_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtMessage_TextChanged(sender As Object, e As EventArgs) Handles txtMessage.TextChanged
         Try
 
             If isMessageForceEditing = True Then Exit Sub
@@ -286,7 +357,7 @@ Partial Public Class ObnoNo
 
 #End Region
 
-    Private Sub dgvList_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvList_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellValueChanged
         Try
             Dim idx2 As Integer
             Dim row As Integer
@@ -366,7 +437,7 @@ Partial Public Class ObnoNo
         End Try
     End Sub
 
-    Private Sub dgvList_CellEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvList_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellEnter
         Dim tmp As String = ""
         If e.RowIndex < 0 Then Exit Sub
 
@@ -525,6 +596,54 @@ Partial Public Class ObnoNo
         dgvList.ResumeLayout()
     End Sub
 
+    Private Sub cmdLineInsert_Click(sender As Object, e As EventArgs) Handles cmdLineInsert.Click
+        If dgvList.CurrentRow Is Nothing Then Exit Sub
+        dgvList.Rows.Insert(dgvList.CurrentRow.Index, 1)
+        rebuildEventRows()
+    End Sub
+
+    Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
+        If dgvList.CurrentRow Is Nothing OrElse dgvList.CurrentRow.IsNewRow Then Exit Sub
+        dgvList.Rows.Remove(dgvList.CurrentRow)
+        rebuildEventRows()
+    End Sub
+
+    Private Sub cmdUp_Click(sender As Object, e As EventArgs) Handles cmdUp.Click
+        moveCurrentRow(-1)
+    End Sub
+
+    Private Sub cmdDown_Click(sender As Object, e As EventArgs) Handles cmdDown.Click
+        moveCurrentRow(1)
+    End Sub
+
+    ''' <summary>
+    ''' Moves the current event row by offset places, the current cell following it. The new-row
+    ''' placeholder is neither moved nor passed.
+    ''' </summary>
+    Private Sub moveCurrentRow(ByVal offset As Integer)
+        If dgvList.CurrentCell Is Nothing Then Exit Sub
+        Dim columnIndex As Integer = dgvList.CurrentCell.ColumnIndex
+        Dim row As DataGridViewRow = dgvList.CurrentRow
+        Dim newIndex As Integer = row.Index + offset
+        If row.IsNewRow Or newIndex < 0 Or newIndex > dgvList.Rows.Count - 2 Then Exit Sub
+
+        dgvList.Rows.Remove(row)
+        dgvList.Rows.Insert(newIndex, row)
+        dgvList.CurrentCell = row.Cells(columnIndex)
+        rebuildEventRows()
+    End Sub
+
+    ''' <summary>
+    ''' After rows are inserted, deleted or moved: marker indices, cell states and the marker list
+    ''' are rebuilt for the row that is current now, and the scenario counts as changed.
+    ''' </summary>
+    Private Sub rebuildEventRows()
+        If dgvList.CurrentRow IsNot Nothing Then currentEventRow = dgvList.CurrentRow.Index
+        setMarkerIndex()
+        makeMarkerList()
+        isValueChanged = True
+    End Sub
+
     ''' <summary>
     ''' Read-only cells hold "--" to mean "not used by this event type". A cell that becomes
     ''' writable gets a default in place of "" or "--", so a type change never leaves the
@@ -630,7 +749,7 @@ Partial Public Class ObnoNo
         isLatLngCorrect = isCorrect
     End Function
 
-    Private Sub dgvList_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs)
+    Private Sub dgvList_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles dgvList.CellPainting
         ' Only row-header cells with a real row are custom-drawn. They show a 1-based row number.
         If e.ColumnIndex < 0 And e.RowIndex >= 0 Then
             'セルの描画を行う
@@ -655,7 +774,7 @@ Partial Public Class ObnoNo
 
 #Region "dataGridView エディット時のコンボボックスクリック捕捉"
 
-    Private Sub dgvList_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs)
+    Private Sub dgvList_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles dgvList.EditingControlShowing
 
         Dim cb As DataGridViewComboBoxEditingControl = TryCast(e.Control, DataGridViewComboBoxEditingControl)
         If cb Is Nothing Then
