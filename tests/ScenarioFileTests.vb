@@ -142,4 +142,62 @@ Public Class ScenarioFileTests
         f.Close()
     End Sub
 
+    ''' <summary>dataCheck's message, or "" when the scenario passes.</summary>
+    Private Function CheckMessage(f As Global.ObnoNo.ObnoNo, Optional isOnlyTesting As Boolean = False) As String
+        Dim args As Object() = {"", isOnlyTesting}
+        Return If(CBool(Run(f, "dataCheck", args)), "", CStr(args(0)))
+    End Function
+
+    <Fact>
+    Public Sub DataCheckRejectsEventsThatDoNotFitTheirUnits()
+        Dim f = OpenEmpty()
+        FillHeader(f)
+        Assert.Equal("イベントを入力して下さい。", CheckMessage(f))
+
+        AddRow(f, "ユニット追加", "clmLat", "35", "clmLng", "135")
+        Dim move = AddRow(f, "ユニット移動", "clmMarkerIndex", "1", "clmLat", "35", "clmLng", "136")
+        Assert.Equal("2行目のマーカー番号は、マーカー追加の前にマーカーイベントが設定されています。", CheckMessage(f))
+
+        ' A row inserted by 挿 has no type yet and passes.
+        f.dgvList.Rows(move).Cells("clmMarkerIndex").Value = "0"
+        SelectRow(f, move)
+        f.cmdLineInsert.PerformClick()
+        Assert.Equal("", CheckMessage(f))
+
+        f.dgvList.Rows(1).Cells("clmEventType").Value = "ユニット削除"
+        f.dgvList.Rows(1).Cells("clmMarkerIndex").Value = "0"
+        Assert.Equal("3行目のマーカー番号：0 は、当行より前のイベントで削除されています。", CheckMessage(f))
+        f.dgvList.Rows(1).Cells("clmEventType").Value = "ウエイト"
+
+        ' A map move's zoom is read in narrow digits and kept within 0 to 19.
+        Dim mapMove = AddRow(f, "地図移動", "clmLat", "35", "clmLng", "136", "clmMessage", "２０")
+        Assert.StartsWith(CStr(mapMove + 1) & "行目のメッセージ欄-地図のズームレベルは", CheckMessage(f))
+        f.dgvList.Rows(mapMove).Cells("clmMessage").Value = "１２"
+        Assert.Equal("", CheckMessage(f))
+        Assert.Equal("12", Cell(f, mapMove, "clmMessage"))
+
+        f.txtScenarioName.Text = "Oregon"
+        Assert.Equal("シナリオのタイトルに、禁止文字「or」が使われています。", CheckMessage(f))
+        f.txtScenarioName.Text = ""
+        Assert.Equal("シナリオのタイトルを入力して下さい。", CheckMessage(f))
+        Assert.Equal("", CheckMessage(f, True))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub LoadRefusesMissingAndBrokenFiles()
+        Dim f = OpenEmpty()
+        Assert.False(CBool(Run(f, "loadScenario", NewPath())))
+        Assert.Equal("シナリオファイルが見つかりません。", f.lblStatus.Text)
+
+        Assert.False(CBool(Run(f, "loadScenario", WriteScenario(Header.Substring(0, Header.LastIndexOf(","c))))))
+        Assert.Equal("シナリオデータが破損しています。", f.lblStatus.Text)
+        Assert.Equal("", f.txtScenarioName.Text)
+
+        Assert.False(CBool(Run(f, "loadScenario", WriteScenario(Header, UnitAdd, UnitAdd & ",""x"""))))
+        Assert.Equal("シナリオデータが破損しています。", f.lblStatus.Text)
+        Assert.Equal("", CStr(Field(f, "savedFileName")))
+        f.Close()
+    End Sub
+
 End Class
