@@ -369,6 +369,9 @@ Partial Public Class ObnoNo
 
         makeMarkerList()
 
+        ' The current cell's editor still holds the value it had before the rows were filled; Mono
+        ' writes a combo editor's value back when the cell is left, so it is refreshed here.
+        Me.dgvList.RefreshEdit()
         Me.dgvList.ResumeLayout()
 
         ' The map position fields are set under this flag and set back right after.

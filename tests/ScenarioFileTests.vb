@@ -67,6 +67,7 @@ Public Class ScenarioFileTests
 
         AnswerFile(file)
         f.cmdLoadByText.PerformClick()
+        SelectRow(f, 1)
         Assert.Equal(typed, Fields(f))
         Assert.Equal("シナリオデータを読み込みました。", f.lblStatus.Text)
         f.Close()
