@@ -119,6 +119,7 @@ Public Class EventListTests
         AddRow(f, "ユニット移動", "clmMarkerIndex", "0", "clmLat", "35.5", "clmLng", "137")
         AddRow(f, "ユニット削除", "clmMarkerIndex", "1")
         AddRow(f, "ユニット移動", "clmMarkerIndex", "0", "clmLat", "--", "clmLng", "--")
+        AddRow(f, "ユニット移動", "clmMarkerIndex", "0", "clmLat", "36", "clmLng", "137.6")
 
         SelectRow(f, 1)
         Assert.Equal({"0|家康|青|35|135|2|4", "1|三成|赤|36|136|1|0"}, Markers(f))
@@ -128,6 +129,10 @@ Public Class EventListTests
         Assert.Equal({"0|家康|青|35.5|137|2|2"}, Markers(f))
         SelectRow(f, 2)
         Assert.Equal(2, Markers(f).Length)
+
+        ' Where neither axis is more than twice the other, the unit faces a diagonal: north-east is 1.
+        SelectRow(f, 5)
+        Assert.Equal({"0|家康|青|36|137.6|2|1"}, Markers(f))
         f.Close()
     End Sub
 
