@@ -383,6 +383,9 @@ Partial Public Class ObnoNo
 
                     'イベントタイプ編集時のマーカーIndex組み直し
                     setMarkerIndex()
+                    ' A type chosen on the new-row placeholder is committed by Mono only after this
+                    ' event, so the rebuild runs again once the row is part of the list.
+                    If dgvList.Rows(row).IsNewRow Then BeginInvoke(New MethodInvoker(AddressOf setMarkerIndex))
 
                 Case "clmMarkerIndex"
                     makeMarkerList()
@@ -657,6 +660,14 @@ Partial Public Class ObnoNo
 
         If isWritable = True Then
             dgvList.Rows(row).Cells(cellName).ReadOnly = False
+            ' .NET opens a read-only column for this and keeps its other cells read-only; Mono
+            ' leaves the column read-only, which keeps every cell of it from editing.
+            If dgvList.Columns(cellName).ReadOnly = True Then
+                For Each otherRow As DataGridViewRow In dgvList.Rows
+                    If otherRow.Index <> row Then otherRow.Cells(cellName).ReadOnly = True
+                Next
+                dgvList.Columns(cellName).ReadOnly = False
+            End If
             tmp = nullStr(dgvList.Rows(row).Cells(cellName).Value)
             'タイムスタンプに値が無い場合、初期値をセット
             Select Case cellName

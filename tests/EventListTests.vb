@@ -7,7 +7,23 @@ Public Class EventListTests
         Dim f = OpenEmpty()
         AddRow(f, "ユニット追加")
         AddRow(f, "ユニット移動")
-        AddRow(f, "ユニット追加")
+
+        ' The last row's type is chosen as a click does: in the new-row placeholder's combo editor.
+        f.numLat.Value = 35D
+        f.numLng.Value = 135D
+        f.dgvList.CurrentCell = f.dgvList.Rows(2).Cells("clmEventType")
+        f.dgvList.BeginEdit(False)
+        Dim combo = CType(f.dgvList.EditingControl, DataGridViewComboBoxEditingControl)
+        combo.SelectedItem = "ユニット追加"
+        Raise(combo, "OnDropDownClosed", EventArgs.Empty)
+        Application.DoEvents()
+        Assert.Equal({"35", "135", "0", "1:赤", "0:↑", "--"}, {"clmLat", "clmLng", "clmSecond", "clmTeamNo", "clmDirection", "clmImageUrl"}.Select(Function(c) Cell(f, 2, c)))
+        ' Its writable cells open an editor when entered, its fixed unit number does not.
+        f.dgvList.CurrentCell = f.dgvList.Rows(2).Cells("clmSecond")
+        Assert.True(f.dgvList.IsCurrentCellInEditMode)
+        f.dgvList.CurrentCell = f.dgvList.Rows(2).Cells("clmMarkerIndex")
+        Assert.False(f.dgvList.IsCurrentCellInEditMode)
+        f.dgvList.CurrentCell = Nothing
 
         Assert.Equal({"0", "", "1"}, {Cell(f, 0, "clmMarkerIndex"), Cell(f, 1, "clmMarkerIndex"), Cell(f, 2, "clmMarkerIndex")})
         Assert.True(f.dgvList.Rows(0).Cells("clmMarkerIndex").ReadOnly)
