@@ -310,7 +310,7 @@ Partial Public Class ObnoNo
                     message = CStr(rowIdx + 1) & "行目のマーカー番号が入力されていません。"
                     Return False
                 End If
-                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).ToString.Trim) Then
+                If Not Integer.TryParse(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).ToString.Trim, Nothing) Then
                     message = CStr(rowIdx + 1) & "行目のマーカー番号は整数で入力して下さい。。"
                     Return False
                 End If

@@ -275,95 +275,107 @@ Partial Public Class ObnoNo
         Dim f3 As StreamReader = New StreamReader(fileName, System.Text.Encoding.UTF8)
         Dim str As String
 
-        '1行ずつ読み込む
-        str = f3.ReadLine()
-        ' Load splits on every comma and strips every double quote. A comma in any text field
-        ' therefore changes the column count and the file is rejected.
-        Dim spl() As String = str.Split(","c)
-        Dim index As Integer
-        Dim index2 As Integer
-        For index = 0 To spl.Length - 1
-            spl(index) = spl(index).Replace("""", "")
-        Next
-
-        ' 16 matches the header fields written by saveToText.
-        If spl.Length <> 16 Then    'CSVのカラム数が従来のものと合致しない時
-            f3.Close()
-            Me.lblStatus.ForeColor = Color.Red
-            Me.lblStatus.Text = "シナリオデータが破損しています。"
-            Return False
-        End If
-
-        Me.txtSCEN_NO.Text = spl(0)
-        Me.txtScenarioName.Text = spl(1)
-        ' Parsing uses the current culture, as CStr did when saving. Text that does not parse, or
-        ' a value outside the control's Minimum..Maximum, throws out of this method.
-        Me.numStartLat.Value = CDec(Double.Parse(spl(2)))
-        Me.numStartLng.Value = CDec(Double.Parse(spl(3)))
-        Me.numStartZoom.Value = CDec(Integer.Parse(spl(4)))
-        Me.txtDateString.Text = spl(5)
-        Me.txtTeam1_Commander.Text = spl(6)
-        Me.numTeam1_Troops.Value = CDec(Integer.Parse(spl(7)))
-        Me.txtTeam1_Description.Text = spl(8)
-        Me.txtTeam2_Commander.Text = spl(9)
-        Me.numTeam2_Troops.Value = CDec(Integer.Parse(spl(10)))
-        Me.txtTeam2_Description.Text = spl(11)
-        Me.txtTeam3_Commander.Text = spl(12)
-        ' Team 3 is optional. With no commander, its troops and description in the file are
-        ' ignored and reset to 0 and "".
-        If spl(12) <> "" Then
-            Me.numTeam3_Troops.Value = CDec(Integer.Parse(spl(13)))
-            Me.txtTeam3_Description.Text = spl(14)
-        Else
-            Me.numTeam3_Troops.Value = 0.0D
-            Me.txtTeam3_Description.Text = ""
-        End If
-        Me.txtCatchText.Text = spl(15)
-
-
-        Me.dgvList.SuspendLayout()
-        ' The flag is True while the grid is refilled and the map is positioned, and it is cleared
-        ' only on the success path.
-        isScenarioDataLoading = True
-        Me.dgvList.Rows.Clear()
-
-        index = 0
-        While True
+        Try
+            '1行ずつ読み込む
             str = f3.ReadLine()
-
-            If str Is Nothing Then Exit While
-
-            spl = str.Split(","c)
-            For index2 = 0 To spl.Length - 1
-                spl(index2) = spl(index2).Replace("""", "")
+            ' Load splits on every comma and strips every double quote. A comma in any text field
+            ' therefore changes the column count and the file is rejected.
+            Dim spl() As String = str.Split(","c)
+            Dim index As Integer
+            Dim index2 As Integer
+            For index = 0 To spl.Length - 1
+                spl(index) = spl(index).Replace("""", "")
             Next
 
-            ' 11 matches the event row written by saveToText. On this failure, the header fields
-            ' and the rows read before the bad line stay in the form.
-            If spl.Length <> 11 Then    'CSVのカラム数が従来のものと合致しない時
+            ' 16 matches the header fields written by saveToText.
+            If spl.Length <> 16 Then    'CSVのカラム数が従来のものと合致しない時
                 f3.Close()
                 Me.lblStatus.ForeColor = Color.Red
                 Me.lblStatus.Text = "シナリオデータが破損しています。"
-                Me.dgvList.ResumeLayout()
                 Return False
             End If
 
+            Me.txtSCEN_NO.Text = spl(0)
+            Me.txtScenarioName.Text = spl(1)
+            ' Parsing uses the current culture, as CStr did when saving. Text that does not parse, or
+            ' a value outside the control's Minimum..Maximum, throws and the file is reported broken.
+            Me.numStartLat.Value = CDec(Double.Parse(spl(2)))
+            Me.numStartLng.Value = CDec(Double.Parse(spl(3)))
+            Me.numStartZoom.Value = CDec(Integer.Parse(spl(4)))
+            Me.txtDateString.Text = spl(5)
+            Me.txtTeam1_Commander.Text = spl(6)
+            Me.numTeam1_Troops.Value = CDec(Integer.Parse(spl(7)))
+            Me.txtTeam1_Description.Text = spl(8)
+            Me.txtTeam2_Commander.Text = spl(9)
+            Me.numTeam2_Troops.Value = CDec(Integer.Parse(spl(10)))
+            Me.txtTeam2_Description.Text = spl(11)
+            Me.txtTeam3_Commander.Text = spl(12)
+            ' Team 3 is optional. With no commander, its troops and description in the file are
+            ' ignored and reset to 0 and "".
+            If spl(12) <> "" Then
+                Me.numTeam3_Troops.Value = CDec(Integer.Parse(spl(13)))
+                Me.txtTeam3_Description.Text = spl(14)
+            Else
+                Me.numTeam3_Troops.Value = 0.0D
+                Me.txtTeam3_Description.Text = ""
+            End If
+            Me.txtCatchText.Text = spl(15)
 
-            ' The grid was cleared above, so the added row's index equals index.
-            Me.dgvList.Rows.Add()
-            'spl(0), splt(1)は暗黙で処理
-            Me.setDgvComboBoxValue("clmEventType", index, spl(2))
-            Me.dgvList.Rows(index).Cells("clmMarkerIndex").Value = spl(3)
-            Me.dgvList.Rows(index).Cells("clmLat").Value = Double.Parse(spl(4))
-            Me.dgvList.Rows(index).Cells("clmLng").Value = Double.Parse(spl(5))
-            Me.dgvList.Rows(index).Cells("clmSecond").Value = Integer.Parse(spl(6))
-            Me.setDgvComboBoxValue("clmTeamNo", index, spl(7))
-            Me.setDgvComboBoxValue("clmDirection", index, spl(8))
-            Me.dgvList.Rows(index).Cells("clmImageUrl").Value = spl(9)
-            Me.dgvList.Rows(index).Cells("clmMessage").Value = spl(10)
 
-            index += 1
-        End While
+            Me.dgvList.SuspendLayout()
+            ' The flag is True while the grid is refilled and the map is positioned, and it is cleared
+            ' again on every path out.
+            isScenarioDataLoading = True
+            Me.dgvList.Rows.Clear()
+
+            index = 0
+            While True
+                str = f3.ReadLine()
+
+                If str Is Nothing Then Exit While
+
+                spl = str.Split(","c)
+                For index2 = 0 To spl.Length - 1
+                    spl(index2) = spl(index2).Replace("""", "")
+                Next
+
+                ' 11 matches the event row written by saveToText. On this failure, the header fields
+                ' and the rows read before the bad line stay in the form.
+                If spl.Length <> 11 Then    'CSVのカラム数が従来のものと合致しない時
+                    f3.Close()
+                    isScenarioDataLoading = False
+                    Me.lblStatus.ForeColor = Color.Red
+                    Me.lblStatus.Text = "シナリオデータが破損しています。"
+                    Me.dgvList.ResumeLayout()
+                    Return False
+                End If
+
+
+                ' The grid was cleared above, so the added row's index equals index.
+                Me.dgvList.Rows.Add()
+                'spl(0), splt(1)は暗黙で処理
+                Me.setDgvComboBoxValue("clmEventType", index, spl(2))
+                Me.dgvList.Rows(index).Cells("clmMarkerIndex").Value = spl(3)
+                Me.dgvList.Rows(index).Cells("clmLat").Value = Double.Parse(spl(4))
+                Me.dgvList.Rows(index).Cells("clmLng").Value = Double.Parse(spl(5))
+                Me.dgvList.Rows(index).Cells("clmSecond").Value = Integer.Parse(spl(6))
+                Me.setDgvComboBoxValue("clmTeamNo", index, spl(7))
+                Me.setDgvComboBoxValue("clmDirection", index, spl(8))
+                Me.dgvList.Rows(index).Cells("clmImageUrl").Value = spl(9)
+                Me.dgvList.Rows(index).Cells("clmMessage").Value = spl(10)
+
+                index += 1
+            End While
+        Catch ex As Exception
+            ' An empty file, or a value that does not parse or is outside its control's range, is
+            ' reported like a wrong column count.
+            f3.Close()
+            isScenarioDataLoading = False
+            Me.dgvList.ResumeLayout()
+            Me.lblStatus.ForeColor = Color.Red
+            Me.lblStatus.Text = "シナリオデータが破損しています。"
+            Return False
+        End Try
 
         setMarkerIndex()
 

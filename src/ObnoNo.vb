@@ -289,6 +289,8 @@ Partial Public Class ObnoNo
 
             '文章の文字数自動チェック/調整
             If currentEditingMessage = editingControl.EventList And txt.Length > 170 Then
+                txt = txt.Substring(0, 170)
+                txtMessage.Text = txt
                 lblStatus.ForeColor = Color.Red
                 lblStatus.Text = "文章が長すぎて、イベントリストのメッセージ欄に入り切りません。文章の末尾を削除します。"
                 System.Windows.Forms.MessageBox.Show("文章が長すぎて、イベントリストのメッセージ欄に入り切りません。文章の末尾を削除します。",

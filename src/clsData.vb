@@ -335,27 +335,27 @@ Public Class clsData
                 intRowsCount = .RowCount
 
                 '明細一覧データ出力
-                Dim FS As New System.IO.StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
-                For intRowsLoop As Integer = 0 To intRowsCount - 1
+                Using FS As New System.IO.StreamWriter(sFileName, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
+                    For intRowsLoop As Integer = 0 To intRowsCount - 1
 
-                    Application.DoEvents()
-                    strWk = ""
+                        Application.DoEvents()
+                        strWk = ""
 
-                    'カラムデータ生成
-                    If intRowsLoop = 0 Then
+                        'カラムデータ生成
+                        If intRowsLoop = 0 Then
+                            For intColLoop As Integer = 0 To intColumnsCount - 1
+                                strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & nullStr(.Columns(intColLoop).HeaderText) & """"
+                            Next
+                            FS.WriteLine(strWk)
+                            strWk = ""
+                        End If
+
                         For intColLoop As Integer = 0 To intColumnsCount - 1
-                            strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & nullStr(.Columns(intColLoop).HeaderText) & """"
+                            strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & nullStr(.Item(intColLoop, intRowsLoop).Value).Replace("""", """""") & """"
                         Next
                         FS.WriteLine(strWk)
-                        strWk = ""
-                    End If
-
-                    For intColLoop As Integer = 0 To intColumnsCount - 1
-                        strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & nullStr(.Item(intColLoop, intRowsLoop).Value) & """"
                     Next
-                    FS.WriteLine(strWk)
-                Next
-                FS.Close()
+                End Using
 
             Catch ex As Exception
                 MessageBox.Show("ファイル出力中にエラーが発生しました。処理を中断します。", sDialogTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -365,6 +365,7 @@ Public Class clsData
         End With
 
         MessageBox.Show("CSVファイルを出力しました。", sDialogTitle, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        dgv_outCSV = True
 
     End Function
 
@@ -460,25 +461,25 @@ Public Class clsData
 
                 '明細一覧データ出力
                 'エンコーディングの変更対応
-                Dim FS As New System.IO.StreamWriter(sFileName, False, encSJIS)
-                For intRowsLoop As Integer = 0 To intRowsCount - 1
-                    strWk = ""
+                Using FS As New System.IO.StreamWriter(sFileName, False, encSJIS)
+                    For intRowsLoop As Integer = 0 To intRowsCount - 1
+                        strWk = ""
 
-                    'カラムデータ生成
-                    If intRowsLoop = 0 And bIsOutputHeader = True Then
+                        'カラムデータ生成
+                        If intRowsLoop = 0 And bIsOutputHeader = True Then
+                            For intColLoop As Integer = 0 To intColumnsCount - 1
+                                strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & (.Columns(intColLoop).ColumnName) & """"
+                            Next
+                            FS.WriteLine(strWk)
+                            strWk = ""
+                        End If
+
                         For intColLoop As Integer = 0 To intColumnsCount - 1
-                            strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & (.Columns(intColLoop).ColumnName) & """"
+                            strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & .Rows(intRowsLoop).Item(intColLoop).ToString().Replace("""", """""") & """"
                         Next
                         FS.WriteLine(strWk)
-                        strWk = ""
-                    End If
-
-                    For intColLoop As Integer = 0 To intColumnsCount - 1
-                        strWk = strWk & IIf(intColLoop = 0, "", ",") & """" & .Rows(intRowsLoop).Item(intColLoop).ToString() & """"
                     Next
-                    FS.WriteLine(strWk)
-                Next
-                FS.Close()
+                End Using
 
             Catch ex As Exception
                 If bIsDoSilent = False Then
@@ -546,14 +547,14 @@ Public Class clsData
             currentDir = currentDir & Filename
 
             If System.IO.File.Exists(currentDir) = False Then
-                Dim fs As New System.IO.StreamWriter(currentDir, False, System.Text.Encoding.GetEncoding(932))
-                fs.WriteLine(Microsoft.VisualBasic.Now.ToString("yyyy/MM/dd HH:mm:ss.ff") & " // ログファイル作成")
-                fs.Close()
+                Using fs As New System.IO.StreamWriter(currentDir, False, System.Text.Encoding.GetEncoding(932))
+                    fs.WriteLine(Microsoft.VisualBasic.Now.ToString("yyyy/MM/dd HH:mm:ss.ff") & " // ログファイル作成")
+                End Using
             End If
 
-            Dim fs2 As New System.IO.StreamWriter(currentDir, True, System.Text.Encoding.GetEncoding(932))
-            fs2.WriteLine(IIf(isNoDateTime = True, "", Microsoft.VisualBasic.Now.ToString("yyyy/MM/dd HH:mm:ss.ff") & " // ") & Message)
-            fs2.Close()
+            Using fs2 As New System.IO.StreamWriter(currentDir, True, System.Text.Encoding.GetEncoding(932))
+                fs2.WriteLine(IIf(isNoDateTime = True, "", Microsoft.VisualBasic.Now.ToString("yyyy/MM/dd HH:mm:ss.ff") & " // ") & Message)
+            End Using
 
         Catch ex As Exception
             Return False

@@ -78,9 +78,13 @@ Friend Module Editor
         Answer(Sub(d) d.DialogResult = result)
     End Sub
 
-    ''' <summary>Types a path into the next file dialog and accepts it.</summary>
-    Sub AnswerFile(path As String)
+    ''' <summary>
+    ''' Types a path into the next file dialog and accepts it; a given thenMessage answers the message
+    ''' that follows.
+    ''' </summary>
+    Sub AnswerFile(path As String, Optional thenMessage As DialogResult = DialogResult.None)
         Answer(Sub(d)
+                   If thenMessage <> DialogResult.None Then AnswerMessage(thenMessage)
                    d.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    d.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
                End Sub)

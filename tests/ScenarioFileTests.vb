@@ -158,6 +158,8 @@ Public Class ScenarioFileTests
         AddRow(f, "ユニット追加", "clmLat", "35", "clmLng", "135")
         Dim move = AddRow(f, "ユニット移動", "clmMarkerIndex", "1", "clmLat", "35", "clmLng", "136")
         Assert.Equal("2行目のマーカー番号は、マーカー追加の前にマーカーイベントが設定されています。", CheckMessage(f))
+        f.dgvList.Rows(move).Cells("clmMarkerIndex").Value = "0.5"
+        Assert.Equal("2行目のマーカー番号は整数で入力して下さい。。", CheckMessage(f))
 
         ' A row inserted by 挿 has no type yet and passes.
         f.dgvList.Rows(move).Cells("clmMarkerIndex").Value = "0"
@@ -198,6 +200,11 @@ Public Class ScenarioFileTests
         Assert.False(CBool(Run(f, "loadScenario", WriteScenario(Header, UnitAdd, UnitAdd & ",""x"""))))
         Assert.Equal("シナリオデータが破損しています。", f.lblStatus.Text)
         Assert.Equal("", CStr(Field(f, "savedFileName")))
+
+        ' A header value that does not parse is reported the same way.
+        Assert.False(CBool(Run(f, "loadScenario", WriteScenario(Header.Replace("""12""", """x""")))))
+        Assert.Equal("シナリオデータが破損しています。", f.lblStatus.Text)
+        Assert.False(f.pnlLoading.Visible)
         f.Close()
     End Sub
 
