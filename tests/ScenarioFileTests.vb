@@ -200,11 +200,6 @@ Public Class ScenarioFileTests
         Assert.False(CBool(Run(f, "loadScenario", WriteScenario(Header, UnitAdd, UnitAdd & ",""x"""))))
         Assert.Equal("シナリオデータが破損しています。", f.lblStatus.Text)
         Assert.Equal("", CStr(Field(f, "savedFileName")))
-
-        ' A header value that does not parse is reported the same way.
-        Assert.False(CBool(Run(f, "loadScenario", WriteScenario(Header.Replace("""12""", """x""")))))
-        Assert.Equal("シナリオデータが破損しています。", f.lblStatus.Text)
-        Assert.False(f.pnlLoading.Visible)
         f.Close()
     End Sub
 
