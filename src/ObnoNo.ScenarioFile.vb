@@ -190,8 +190,7 @@ Partial Public Class ObnoNo
 
         'ドロップされたファイルやフォルダの一覧を取得する
         Dim fileName() As String = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
-        Dim dt As DataTable = objFilePathStringsUtil.GetFileList(fileName, "")
-        Dim destination As String = ""
+        objFilePathStringsUtil.GetFileList(fileName, "")
 
 
         'ファイルだけドロップされた時は、ファイルを表示する
@@ -260,8 +259,6 @@ Partial Public Class ObnoNo
         Return True
 
     End Function
-
-    Private dontShowDialog As Boolean
 
     Private Function loadDataFromFile(ByVal fileName As String) As Boolean
 
@@ -386,9 +383,6 @@ Partial Public Class ObnoNo
         Me.dgvList.RefreshEdit()
         Me.dgvList.ResumeLayout()
 
-        ' The map position fields are set under this flag and set back right after.
-        dontShowDialog = True
-
         ' The current and _back latitude and longitude pairs both start at the scenario's start
         ' position.
         Me.numLat.Value = Me.numStartLat.Value
@@ -411,7 +405,6 @@ Partial Public Class ObnoNo
 
         End Try
 
-        dontShowDialog = False
         isScenarioDataLoading = False
 
         'StreamReaderを閉じる

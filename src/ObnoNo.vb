@@ -78,9 +78,7 @@ Partial Public Class ObnoNo
 
     Private Sub dgvCurrentMarker_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCurrentMarker.CellClick
         Try
-            Dim row As Integer
             Dim idx As Integer
-            row = e.RowIndex
 
             ' A missing, unparsable or zero coordinate stops here, before anything is written to
             ' the page. The check also updates lblStatus.
@@ -114,9 +112,7 @@ Partial Public Class ObnoNo
 
     Private Sub dgvCurrentMarker_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvCurrentMarker.CellDoubleClick
         Try
-            Dim row As Integer
             Dim idx As Integer
-            row = e.RowIndex
 
             If isLatLngCorrect(dgvCurrentMarker.Rows(e.RowIndex).Cells("clmLat2").Value, dgvCurrentMarker.Rows(e.RowIndex).Cells("clmLng2").Value) = False Then
                 Exit Sub
@@ -361,11 +357,9 @@ Partial Public Class ObnoNo
 
     Private Sub dgvList_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellValueChanged
         Try
-            Dim idx2 As Integer
             Dim row As Integer
             Dim colname As String
 
-            idx2 = e.ColumnIndex
             row = e.RowIndex
             colname = dgvList.Columns(e.ColumnIndex).Name
 
@@ -443,7 +437,6 @@ Partial Public Class ObnoNo
     End Sub
 
     Private Sub dgvList_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellEnter
-        Dim tmp As String = ""
         If e.RowIndex < 0 Then Exit Sub
 
         'シナリオのデータロード中はGUIの変更を抑止
@@ -469,12 +462,6 @@ Partial Public Class ObnoNo
         Me.currentEventRow = e.RowIndex
 
         Try
-            Dim msgstr As String
-            Dim evenTypeNumber As String
-            msgstr = nullStr(dgvList.Rows(e.RowIndex).Cells("clmMessage").Value).Trim
-
-            evenTypeNumber = getDgvComboBoxValue(nullStr(dgvList.Rows(e.RowIndex).Cells("clmEventType").Value))
-
             'メッセージemtrの自動編集を開始
             isMessageForceEditing = True
             txtMessage.Text = ""
