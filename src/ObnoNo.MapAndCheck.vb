@@ -250,7 +250,7 @@ Partial Public Class ObnoNo
 
     Private Sub cmdExecTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExecTest.Click
 
-        Dim cmp As String = savedFileName, iframeSRC As String = "", errMessage As String = ""
+        Dim fileName As String = savedFileName, iframeSRC As String = "", errMessage As String = ""
 
         ' The preview uses the lighter check, so empty messages, title and commander names do not
         ' block it.
@@ -263,7 +263,7 @@ Partial Public Class ObnoNo
         End If
 
         ' iframeSRC is passed in empty and then given to the browser window below.
-        If Not saveToText(cmp, True, iframeSRC) Then
+        If Not saveToText(fileName, True, iframeSRC) Then
             lblStatus.ForeColor = Color.Red
             lblStatus.Text = "シナリオデータ生成に失敗しました。"
             MessageBox.Show("シナリオデータ生成に失敗しました。", _

@@ -43,7 +43,7 @@ Partial Public Class ObnoNo
         Dim second As String
         Dim direction As String
         Dim team As String
-        Dim catchText As String
+        Dim message As String
         Dim objStreamWriter As StreamWriter = Nothing
 
         ' Reset so a ByRef caller gets only this call's text, even when the save dialog is
@@ -111,7 +111,7 @@ Partial Public Class ObnoNo
             team = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmTeamNo").Value)).ToString.Replace("--", "")
             direction = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmDirection").Value)).ToString.Replace("--", "")
             imageUrl = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmImageUrl").Value).ToString.Replace("--", "")
-            catchText = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmMessage").Value).ToString.Replace("--", "")
+            message = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmMessage").Value).ToString.Replace("--", "")
 
             ' Empty numeric cells are written as "0" so that Double.Parse and Integer.Parse
             ' succeed on load. The image URL and message may stay empty.
@@ -135,7 +135,7 @@ Partial Public Class ObnoNo
             csv = csv & """" & team & ""","
             csv = csv & """" & direction & ""","
             csv = csv & """" & imageUrl & ""","
-            csv = csv & """" & catchText & """"
+            csv = csv & """" & message & """"
             If isOnlyGetText = False Then objStreamWriter.WriteLine(csv)      'ファイルに書き込む
             ScenDataText = ScenDataText & csv & vbCrLf
         Next
@@ -269,12 +269,12 @@ Partial Public Class ObnoNo
         End If
 
         '該当ファイルのStreamReaderを取得
-        Dim f3 As StreamReader = New StreamReader(fileName, System.Text.Encoding.UTF8)
+        Dim reader As StreamReader = New StreamReader(fileName, System.Text.Encoding.UTF8)
         Dim str As String
 
         Try
             '1行ずつ読み込む
-            str = f3.ReadLine()
+            str = reader.ReadLine()
             ' Load splits on every comma and strips every double quote. A comma in any text field
             ' therefore changes the column count and the file is rejected.
             Dim spl() As String = str.Split(","c)
@@ -286,7 +286,7 @@ Partial Public Class ObnoNo
 
             ' 16 matches the header fields written by saveToText.
             If spl.Length <> 16 Then    'CSVのカラム数が従来のものと合致しない時
-                f3.Close()
+                reader.Close()
                 Me.lblStatus.ForeColor = Color.Red
                 Me.lblStatus.Text = "シナリオデータが破損しています。"
                 Return False
@@ -327,7 +327,7 @@ Partial Public Class ObnoNo
 
             index = 0
             While True
-                str = f3.ReadLine()
+                str = reader.ReadLine()
 
                 If str Is Nothing Then Exit While
 
@@ -339,7 +339,7 @@ Partial Public Class ObnoNo
                 ' 11 matches the event row written by saveToText. On this failure, the header fields
                 ' and the rows read before the bad line stay in the form.
                 If spl.Length <> 11 Then    'CSVのカラム数が従来のものと合致しない時
-                    f3.Close()
+                    reader.Close()
                     isScenarioDataLoading = False
                     Me.lblStatus.ForeColor = Color.Red
                     Me.lblStatus.Text = "シナリオデータが破損しています。"
@@ -366,7 +366,7 @@ Partial Public Class ObnoNo
         Catch ex As Exception
             ' An empty file, or a value that does not parse or is outside its control's range, is
             ' reported like a wrong column count.
-            f3.Close()
+            reader.Close()
             isScenarioDataLoading = False
             Me.dgvList.ResumeLayout()
             Me.lblStatus.ForeColor = Color.Red
@@ -408,7 +408,7 @@ Partial Public Class ObnoNo
         isScenarioDataLoading = False
 
         'StreamReaderを閉じる
-        f3.Close()
+        reader.Close()
 
         Me.lblStatus.ForeColor = Color.Black
         Me.lblStatus.Text = "シナリオデータを読み込みました。"
