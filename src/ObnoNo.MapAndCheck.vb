@@ -306,44 +306,44 @@ Partial Public Class ObnoNo
 
             ' A marker number is required for move, add, remove and speech-bubble events.
             If actionType = "0" Or actionType = "1" Or actionType = "2" Or actionType = "4" Then
-                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).ToString.Trim.Length = 0 Then
+                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).Trim.Length = 0 Then
                     message = CStr(rowIdx + 1) & "行目のマーカー番号が入力されていません。"
                     Return False
                 End If
-                If Not Integer.TryParse(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).ToString.Trim, Nothing) Then
+                If Not Integer.TryParse(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).Trim, Nothing) Then
                     message = CStr(rowIdx + 1) & "行目のマーカー番号は整数で入力して下さい。。"
                     Return False
                 End If
             End If
 
             ' 緯度
-            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLat").Value).ToString, errChar) Then
+            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLat").Value), errChar) Then
                 message = CStr(rowIdx + 1) & "行目の緯度に、禁止文字「" & errChar & "」が使われています。"
                 Return False
             End If
             ' Coordinates are required only for move, add, battle and map move; forbidden
             ' characters are checked for every row.
             If actionType = "0" Or actionType = "1" Or actionType = "3" Or actionType = "6" Then
-                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLat").Value).ToString.Trim.Length = 0 Then
+                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLat").Value).Trim.Length = 0 Then
                     message = CStr(rowIdx + 1) & "行目の緯度が入力されていません。"
                     Return False
                 End If
-                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLat").Value).ToString.Trim) Then
+                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLat").Value).Trim) Then
                     message = CStr(rowIdx + 1) & "行目の緯度は数値で入力して下さい。。"
                     Return False
                 End If
             End If
             '経度
-            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLng").Value).ToString, errChar) Then
+            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLng").Value), errChar) Then
                 message = CStr(rowIdx + 1) & "行目の経度に、禁止文字「" & errChar & "」が使われています。"
                 Return False
             End If
             If actionType = "0" Or actionType = "1" Or actionType = "3" Or actionType = "6" Then
-                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLng").Value).ToString.Trim.Length = 0 Then
+                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLng").Value).Trim.Length = 0 Then
                     message = CStr(rowIdx + 1) & "行目の経度が入力されていません。"
                     Return False
                 End If
-                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLng").Value).ToString.Trim) Then
+                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmLng").Value).Trim) Then
                     message = CStr(rowIdx + 1) & "行目の経度は数値で入力して下さい。。"
                     Return False
                 End If
@@ -351,11 +351,11 @@ Partial Public Class ObnoNo
             ' 秒数
             If actionType = "0" Or actionType = "1" Or actionType = "2" Or actionType = "3" _
                     Or actionType = "4" Or actionType = "5" Or actionType = "6" Or actionType = "99" Then
-                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmSecond").Value).ToString.Trim.Length = 0 Then
+                If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmSecond").Value).Trim.Length = 0 Then
                     message = CStr(rowIdx + 1) & "行目の秒数が入力されていません。"
                     Return False
                 End If
-                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmSecond").Value).ToString.Trim) Then
+                If Not IsNumeric(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmSecond").Value).Trim) Then
                     message = CStr(rowIdx + 1) & "行目の秒数は数値で入力して下さい。。"
                     Return False
                 End If
@@ -377,12 +377,12 @@ Partial Public Class ObnoNo
             End If
 
             ' imageUrl
-            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmImageUrl").Value).ToString, errChar) Then
+            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmImageUrl").Value), errChar) Then
                 message = CStr(rowIdx + 1) & "行目の画像ＵＲＬに、禁止文字「" & errChar & "」が使われています。"
                 Return False
             End If
             ' message
-            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMessage").Value).ToString, errChar) Then
+            If isFoundErrorChar(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMessage").Value), errChar) Then
                 message = CStr(rowIdx + 1) & "行目のメッセージに、禁止文字「" & errChar & "」が使われています。"
                 Return False
             End If
@@ -390,7 +390,7 @@ Partial Public Class ObnoNo
             ' text.
             If Not isOnlyTesting Then
                 If actionType = "4" Or actionType = "5" Then
-                    If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMessage").Value).ToString.Trim.Length = 0 Then
+                    If clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMessage").Value).Trim.Length = 0 Then
                         message = CStr(rowIdx + 1) & "行目のメッセージが入力されていません。"
                         Return False
                     End If
@@ -401,7 +401,7 @@ Partial Public Class ObnoNo
             ' Empty means the zoom is left unchanged; 0 to 19 is accepted.
             If actionType = "6" Then
                 ' errChar is reused here as scratch text and is overwritten.
-                errChar = clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMessage").Value).ToString.Trim
+                errChar = clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMessage").Value).Trim
                 errChar = StrConv(errChar, VbStrConv.Narrow)
                 dgvList.Rows(rowIdx).Cells("clmMessage").Value = errChar
                 If errChar.Length > 0 Then
@@ -445,7 +445,7 @@ Partial Public Class ObnoNo
                 End Select
             End If
             If actionType = "0" Or actionType = "2" Or actionType = "4" Then
-                If intMarkerId < Integer.Parse(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value).ToString) Then
+                If intMarkerId < Integer.Parse(clsData.nullStr(dgvList.Rows(rowIdx).Cells("clmMarkerIndex").Value)) Then
                     message = CStr(rowIdx + 1) & "行目のマーカー番号は、マーカー追加の前にマーカーイベントが設定されています。"
                     Return False
                 End If

@@ -103,15 +103,15 @@ Partial Public Class ObnoNo
         For i = 0 To Me.dgvList.Rows.Count - 2
             ' Every "--" is removed from each cell value, including inside free text such as the
             ' message.
-            commandstr = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmEventType").Value)).ToString.Replace("--", "")
-            markerIndex = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmMarkerIndex").Value).ToString.Replace("--", "")
-            lat = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmLat").Value).ToString.Replace("--", "")
-            lng = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmLng").Value).ToString.Replace("--", "")
-            second = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmSecond").Value).ToString.Replace("--", "")
-            team = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmTeamNo").Value)).ToString.Replace("--", "")
-            direction = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmDirection").Value)).ToString.Replace("--", "")
-            imageUrl = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmImageUrl").Value).ToString.Replace("--", "")
-            message = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmMessage").Value).ToString.Replace("--", "")
+            commandstr = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmEventType").Value)).Replace("--", "")
+            markerIndex = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmMarkerIndex").Value).Replace("--", "")
+            lat = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmLat").Value).Replace("--", "")
+            lng = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmLng").Value).Replace("--", "")
+            second = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmSecond").Value).Replace("--", "")
+            team = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmTeamNo").Value)).Replace("--", "")
+            direction = Me.getDgvComboBoxValue(clsData.nullStr(Me.dgvList.Rows(i).Cells("clmDirection").Value)).Replace("--", "")
+            imageUrl = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmImageUrl").Value).Replace("--", "")
+            message = clsData.nullStr(Me.dgvList.Rows(i).Cells("clmMessage").Value).Replace("--", "")
 
             ' Empty numeric cells are written as "0" so that Double.Parse and Integer.Parse
             ' succeed on load. The image URL and message may stay empty.
@@ -298,19 +298,19 @@ Partial Public Class ObnoNo
             ' a value outside the control's Minimum..Maximum, throws and the file is reported broken.
             Me.numStartLat.Value = CDec(Double.Parse(spl(2)))
             Me.numStartLng.Value = CDec(Double.Parse(spl(3)))
-            Me.numStartZoom.Value = CDec(Integer.Parse(spl(4)))
+            Me.numStartZoom.Value = Integer.Parse(spl(4))
             Me.txtDateString.Text = spl(5)
             Me.txtTeam1_Commander.Text = spl(6)
-            Me.numTeam1_Troops.Value = CDec(Integer.Parse(spl(7)))
+            Me.numTeam1_Troops.Value = Integer.Parse(spl(7))
             Me.txtTeam1_Description.Text = spl(8)
             Me.txtTeam2_Commander.Text = spl(9)
-            Me.numTeam2_Troops.Value = CDec(Integer.Parse(spl(10)))
+            Me.numTeam2_Troops.Value = Integer.Parse(spl(10))
             Me.txtTeam2_Description.Text = spl(11)
             Me.txtTeam3_Commander.Text = spl(12)
             ' Team 3 is optional. With no commander, its troops and description in the file are
             ' ignored and reset to 0 and "".
             If spl(12) <> "" Then
-                Me.numTeam3_Troops.Value = CDec(Integer.Parse(spl(13)))
+                Me.numTeam3_Troops.Value = Integer.Parse(spl(13))
                 Me.txtTeam3_Description.Text = spl(14)
             Else
                 Me.numTeam3_Troops.Value = 0.0D

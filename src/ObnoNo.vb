@@ -408,7 +408,7 @@ Partial Public Class ObnoNo
             End Select
 
             'マーカーindexが入ったらメッセージ欄のデフォルト文章を作主張して挿入。メッセージ欄の自動編集の開始
-            If CType(getDgvComboBoxValue(dgvList.Rows(row).Cells(0).Value), Double) = 4 And
+            If getDgvComboBoxValue(nullStr(dgvList.Rows(row).Cells("clmEventType").Value)) = "4" And
                 nullStr(dgvList.Rows(row).Cells("clmMarkerIndex").Value) <> "" And
                 nullStr(dgvList.Rows(row).Cells("clmMessage").Value) = "" Then
 
@@ -492,7 +492,7 @@ Partial Public Class ObnoNo
 
         'まずユニット追加を抽出してmarker indexを設定
         For row As Integer = 0 To dgvList.Rows.Count - 2
-            If getDgvComboBoxValue(nullStr(dgvList.Rows(row).Cells(0).Value)) = "1" Then
+            If getDgvComboBoxValue(nullStr(dgvList.Rows(row).Cells("clmEventType").Value)) = "1" Then
                 'ユニット追加だったらmarker index情報を記載してからインクリメント
                 dgvList.Rows(row).Cells("clmMarkerIndex").Value = markerindex.ToString
                 dgvList.Rows(row).Cells("clmMarkerIndex").ReadOnly = True
@@ -505,7 +505,7 @@ Partial Public Class ObnoNo
             ' Rows whose type maps to "" (an unknown label) match no branch and keep their current
             ' cell states.
             Dim evn As String
-            evn = getDgvComboBoxValue(nullStr(dgvList.Rows(row).Cells(0).Value))
+            evn = getDgvComboBoxValue(nullStr(dgvList.Rows(row).Cells("clmEventType").Value))
 
             '各行の入力可能・不能を設定
             If evn = "0" Then
