@@ -230,7 +230,7 @@ Partial Public Class ObnoNo
     ''' The flag stays raised while txtMessage is refilled, so txtMessage_TextChanged returns early
     ''' and does not write the old text back into the target control.
     ''' </summary>
-    Private Sub setEditingMessage(ByVal enteredTeam As editingControl)
+    Private Sub setEditingMessage(ByVal enteredControl As editingControl)
         '現在のメッセージ自動更新機能を有効化してから入力欄のテキストを更新
         isMessageForceEditing = True
 
@@ -241,7 +241,7 @@ Partial Public Class ObnoNo
 
         ' A value not listed here leaves currentEditingMessage unchanged while txtMessage has
         ' already been cleared.
-        Select Case enteredTeam
+        Select Case enteredControl
             Case editingControl.Team1Description
                 txtMessage.Text = txtTeam1_Description.Text
                 currentEditingMessage = editingControl.Team1Description

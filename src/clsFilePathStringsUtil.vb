@@ -2,7 +2,7 @@ Imports System
 Imports System.IO
 
 '--------------------------------------------------------------------------------
-'   Class        : clsFilePathStrings
+'   Class        : clsFilePathStringsUtil
 '   Description  : フォルダ/ファイル情報関連のクラス
 '--------------------------------------------------------------------------------
 
