@@ -666,28 +666,28 @@ Partial Public Class ObnoNo
                         ' Default seconds depend on the event type: move 2, add 0, delete 0,
                         ' battle 1, speech message 3, commentary 5, map move 0, wait 1. Any other
                         ' type falls back to "0".
-                        Dim newtmp As String = "0"
+                        Dim defaultSecond As String = "0"
 
                         Select Case getDgvComboBoxValue(dgvList.Rows(row).Cells("clmEventType").Value)
                             Case "0"
-                                newtmp = "2"
+                                defaultSecond = "2"
                             Case "1"
-                                newtmp = "0"
+                                defaultSecond = "0"
                             Case "2"
-                                newtmp = "0"
+                                defaultSecond = "0"
                             Case "3"
-                                newtmp = "1"
+                                defaultSecond = "1"
                             Case "4"
-                                newtmp = "3"
+                                defaultSecond = "3"
                             Case "5"
-                                newtmp = "5"
+                                defaultSecond = "5"
                             Case "6"
-                                newtmp = "0"
+                                defaultSecond = "0"
                             Case "99"
-                                newtmp = "1"
+                                defaultSecond = "1"
                         End Select
 
-                        dgvList.Rows(row).Cells(cellName).Value = newtmp
+                        dgvList.Rows(row).Cells(cellName).Value = defaultSecond
                     End If
                 Case "clmTeamNo"
                     tmp = getDgvComboBoxValue(tmp)
