@@ -596,7 +596,13 @@ Partial Public Class ObnoNo
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
         If dgvList.CurrentRow Is Nothing OrElse dgvList.CurrentRow.IsNewRow Then Exit Sub
-        dgvList.Rows.Remove(dgvList.CurrentRow)
+        Dim rowIndex As Integer = dgvList.CurrentCell.RowIndex
+        Dim columnIndex As Integer = dgvList.CurrentCell.ColumnIndex
+        ' The open cell is left before the row goes, and the row taking its place is entered anew.
+        dgvList.CurrentCell = Nothing
+        dgvList.Rows.RemoveAt(rowIndex)
+        currentEventRow = -1
+        dgvList.CurrentCell = dgvList.Rows(rowIndex).Cells(columnIndex)
         rebuildEventRows()
     End Sub
 
@@ -619,6 +625,7 @@ Partial Public Class ObnoNo
         Dim newIndex As Integer = row.Index + offset
         If row.IsNewRow Or newIndex < 0 Or newIndex > dgvList.Rows.Count - 2 Then Exit Sub
 
+        dgvList.CurrentCell = Nothing
         dgvList.Rows.Remove(row)
         dgvList.Rows.Insert(newIndex, row)
         dgvList.CurrentCell = row.Cells(columnIndex)

@@ -86,7 +86,7 @@ Public Class EventListTests
     <Fact>
     Public Sub RowButtonsInsertDeleteAndMoveTheCurrentRow()
         Dim f = OpenEmpty()
-        AddRow(f, "ユニット追加", "clmLat", "35", "clmLng", "135")
+        AddRow(f, "ユニット追加", "clmLat", "35", "clmLng", "135", "clmMessage", "家康")
         AddRow(f, "ウエイト")
         AddRow(f, "解説メッセージ", "clmMessage", "a")
         SelectRow(f, 0)
@@ -96,6 +96,7 @@ Public Class EventListTests
         f.cmdDown.PerformClick()
         Assert.Equal({"ウエイト", "ユニット追加"}, {Cell(f, 0, "clmEventType"), Cell(f, 1, "clmEventType")})
         Assert.Equal(1, f.dgvList.CurrentCell.RowIndex)
+        Assert.Equal("家康", f.txtMessage.Text)
         Assert.Equal(1, f.dgvCurrentMarker.Rows.Count)
         f.cmdDown.PerformClick()
         f.cmdDown.PerformClick()
@@ -111,6 +112,8 @@ Public Class EventListTests
         f.cmdDelete.PerformClick()
         Assert.Equal(4, f.dgvList.Rows.Count)
         Assert.Equal(0, f.dgvCurrentMarker.Rows.Count)
+        ' The editor leaves the deleted row's message for the row now current, the new-row placeholder.
+        Assert.Equal("", f.txtMessage.Text)
 
         ' The new-row placeholder is neither deleted nor moved.
         SelectRow(f, 3)
